@@ -74,7 +74,7 @@ Partial Class Form1
         Me.tbFileFilter.Name = "tbFileFilter"
         Me.tbFileFilter.Size = New System.Drawing.Size(271, 20)
         Me.tbFileFilter.TabIndex = 3
-        Me.tbFileFilter.Text = "*"
+        Me.tbFileFilter.Text = ".*"
         '
         'Label3
         '

@@ -74,6 +74,17 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Search_WithTheDefaultFilterTakesEveryFile()
+        WriteFile("a.txt", "id=12", "ASCII")
+        WriteFile("c.log", "id=99", "ASCII")
+        Using form As New FreeRegEx.Form1
+            form.tbFolder.Text = folder
+            form.tbRegex.Text = "id=(\d+)"
+            Assert.Equal({"a.txt|0|id=12|12", "c.log|0|id=99|99"}, Rows(form.dgData.DataSource))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Errors_GoToTheStatusBoxAndThrowNothing()
         WriteFile("a.txt", "id=12", "ASCII")
         Dim cases = {
