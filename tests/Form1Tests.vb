@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Drives Form1 as a user does. All tests stand in this one class, so that xunit runs them one
-''' after another on one thread: WinForms under Mono takes no parallel forms.
+''' after another on one thread: WinForms under Mono may not take forms on parallel threads.
 ''' </summary>
 Public Class Form1Tests
     Implements IDisposable
