@@ -12,8 +12,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs on every keystroke and rescans the whole folder. Half-typed patterns, bad filters and
-    ''' an empty folder path throw ArgumentException, which is shown in tbStatus.
+    ''' Runs on every keystroke and rescans the whole folder. Half-typed patterns, bad filters, an
+    ''' empty or missing folder path and unreadable files throw, and the error is shown in tbStatus.
     ''' </summary>
     Private Sub tbRegex_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRegex.TextChanged
         Try
@@ -26,9 +26,9 @@ Public Class Form1
             Dim dt As DataTable = Nothing
             For Each fileInfo In files
                 ' The filter is a regular expression that may match anywhere in the name. It is
-                ' not a wildcard.
+                ' not a wildcard. An empty pattern would match at every position, so no file is read.
                 fileMatch = Regex.Match(fileInfo.Name, tbFileFilter.Text)
-                If fileMatch.Success Then
+                If fileMatch.Success AndAlso tbRegex.Text <> "" Then
                     ' Every file is decoded as EUC-KR, whatever its real encoding.
                     Dim sr As StreamReader = New StreamReader(fileInfo.OpenRead(), System.Text.Encoding.GetEncoding("EUC-KR"))
                     Dim contents As String = sr.ReadToEnd
@@ -70,7 +70,7 @@ Public Class Form1
             Next
             ' If no file matched, dt is Nothing and the grid is cleared.
             dgData.DataSource = dt
-        Catch ex As ArgumentException
+        Catch ex As Exception
             tbStatus.Text = ex.Message
             tbStatus.AppendText(ex.StackTrace)
         End Try

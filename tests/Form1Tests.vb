@@ -70,6 +70,8 @@ Public Class Form1Tests
             Assert.Equal({"a.txt|0|id=12|id|12", "a.txt|7|name=alpha|name|alpha", "b.txt|0|이름=홍길동|이름|홍길동"}, Rows(dt))
             form.tbRegex.Text = "nowhere=(\d+)"
             Assert.Null(form.dgData.DataSource)
+            form.tbRegex.Text = ""
+            Assert.Null(form.dgData.DataSource)
         End Using
     End Sub
 
@@ -87,8 +89,10 @@ Public Class Form1Tests
     <Fact>
     Public Sub Errors_GoToTheStatusBoxAndThrowNothing()
         WriteFile("a.txt", "id=12", "ASCII")
-        Dim cases = {
+        Dim missing = Path.Combine(folder, "missing")
+        Dim cases As (String(), Exception)() = {
             ({"", ".*", "id"}, Assert.Throws(Of ArgumentException)(Function() New DirectoryInfo(""))),
+            ({missing, ".*", "id"}, Assert.Throws(Of DirectoryNotFoundException)(Function() New DirectoryInfo(missing).GetFiles())),
             ({folder, ".*", "id=("}, Assert.Throws(Of ArgumentException)(Function() New RegularExpressions.Regex("id=("))),
             ({folder, "*", "id"}, Assert.Throws(Of ArgumentException)(Function() New RegularExpressions.Regex("*")))}
         For Each c In cases
