@@ -29,7 +29,7 @@ Partial Class Form1
         Me.tbRegex = New System.Windows.Forms.TextBox()
         Me.dgData = New System.Windows.Forms.DataGridView()
         Me.tbStatus = New System.Windows.Forms.TextBox()
-        Me.tbSave = New System.Windows.Forms.Button()
+        Me.bnSave = New System.Windows.Forms.Button()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         CType(Me.dgData, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -109,21 +109,21 @@ Partial Class Form1
         Me.tbStatus.Size = New System.Drawing.Size(884, 95)
         Me.tbStatus.TabIndex = 8
         '
-        'tbSave
+        'bnSave
         '
-        Me.tbSave.Location = New System.Drawing.Point(732, 58)
-        Me.tbSave.Name = "tbSave"
-        Me.tbSave.Size = New System.Drawing.Size(83, 24)
-        Me.tbSave.TabIndex = 9
-        Me.tbSave.Text = "Save"
-        Me.tbSave.UseVisualStyleBackColor = True
+        Me.bnSave.Location = New System.Drawing.Point(732, 58)
+        Me.bnSave.Name = "bnSave"
+        Me.bnSave.Size = New System.Drawing.Size(83, 24)
+        Me.bnSave.TabIndex = 9
+        Me.bnSave.Text = "Save"
+        Me.bnSave.UseVisualStyleBackColor = True
         '
         'Form1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(911, 603)
-        Me.Controls.Add(Me.tbSave)
+        Me.Controls.Add(Me.bnSave)
         Me.Controls.Add(Me.tbStatus)
         Me.Controls.Add(Me.dgData)
         Me.Controls.Add(Me.Label3)
@@ -150,7 +150,7 @@ Partial Class Form1
     Friend WithEvents tbRegex As System.Windows.Forms.TextBox
     Friend WithEvents dgData As System.Windows.Forms.DataGridView
     Friend WithEvents tbStatus As System.Windows.Forms.TextBox
-    Friend WithEvents tbSave As System.Windows.Forms.Button
+    Friend WithEvents bnSave As System.Windows.Forms.Button
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
 
 End Class

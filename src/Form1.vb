@@ -76,7 +76,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Private Sub tbSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbSave.Click
+    Private Sub bnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnSave.Click
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
             Dim dt As DataTable
             dt = dgData.DataSource

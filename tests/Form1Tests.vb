@@ -110,7 +110,7 @@ Public Class Form1Tests
         Using form As New FreeRegEx.Form1
             Search(form, folder, "\.txt$", "id=(\d+)")
             form.SaveFileDialog1.FileName = saved
-            ClickAndAccept(form, form.tbSave)
+            ClickAndAccept(form, form.bnSave)
         End Using
         Assert.Equal("a.txt" & vbTab & "0" & vbTab & "id=12" & vbTab & "12" & vbTab & vbCrLf &
                      "a.txt" & vbTab & "6" & vbTab & "id=345" & vbTab & "345" & vbTab & vbCrLf, File.ReadAllText(saved))
