@@ -60,7 +60,7 @@ Public Class Form1
                             ' Group values start after ID, File and Position.
                             i = 3
                             For Each g In fileMatch.Groups
-                                row.Item(i) = Convert.ToString(g.Value)
+                                row.Item(i) = g.Value
                                 i += 1
                             Next
                             dt.Rows.Add(row)
